@@ -8,6 +8,7 @@ Imports System.Web.UI.HtmlControls
 Namespace ASP
 Public Class theatre_theatreblock_aspx
     Inherits Global.Theatre_TheatreBlock
+    Implements System.Web.SessionState.IRequiresSessionState
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object
@@ -17,7 +18,6 @@ Public Class theatre_theatreblock_aspx
     Public Sub New()
         Me.AppRelativeVirtualPath = "~/Theatre/TheatreBlock.aspx"
         If Not __initialized Then
-            __stringResource = Me.ReadStringResource()
             Dim dependencies(1) As String
             dependencies(0) = "~/Theatre/TheatreBlock.aspx"
             dependencies(1) = "~/Theatre/TheatreBlock.aspx.vb"
@@ -108,10 +108,10 @@ Public Class theatre_theatreblock_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/jquery-1.9.0.js""></script>" & vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/jquery-ui-1.10.0.custom.js""></script>" & vbCrLf & "    "))
         jqueryUiLink = Me.__BuildControl__control8()
         parser.AddParsedSubObject(jqueryUiLink)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 257, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
         dateTimePickerLink = Me.__BuildControl__control9()
         parser.AddParsedSubObject(dateTimePickerLink)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(257, 4189, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf))
         Return head
     End Function
 
@@ -347,19 +347,19 @@ Public Class theatre_theatreblock_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                <div id=""SummaryDiv"" style=""margin-top: 0px; padding: 3px; width: 100%; box-sizing: border-box;"">" & vbCrLf & "                    "))
         slnoHidden = Me.__BuildControlhidBkSlno()
         parser.AddParsedSubObject(slnoHidden)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4446, 521, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    <div class=""sectionSubTitle"" style=""font-weight: bold"">" & vbCrLf & "                        <p class=""lable"">" & vbCrLf & "                            Theatre</p>" & vbCrLf & "                    </div>" & vbCrLf & "                    <div class=""span12"">" & vbCrLf & "                        "))
         theatreText = Me.__BuildControltxtTheatre()
         parser.AddParsedSubObject(theatreText)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
         theatreHidden = Me.__BuildControlhidTheatre()
         parser.AddParsedSubObject(theatreHidden)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(4967, 336, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & "                    <div class=""sectionSubTitle"" style=""font-weight: bold"">" & vbCrLf & "                        <p class=""lable"">" & vbCrLf & "                            Table</p>" & vbCrLf & "                    </div>" & vbCrLf & "                    <div class=""span12"">" & vbCrLf & "                        "))
         tableText = Me.__BuildControltxtTable()
         parser.AddParsedSubObject(tableText)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
         tableHidden = Me.__BuildControlhidTable()
         parser.AddParsedSubObject(tableHidden)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5303, 314, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    </div>" & vbCrLf & "                    "))
         caption = Me.__BuildControllblCaption()
         parser.AddParsedSubObject(caption)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        <table style=""width: 100%;padding:10px;"" cellpadding=""0"" cellspacing=""0"">" & vbCrLf & "                            <tr>" & vbCrLf & "                                <td>From<br />" & vbCrLf & "                                    "))
@@ -368,13 +368,13 @@ Public Class theatre_theatreblock_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                                <td>To<br />" & vbCrLf & "                                    "))
         toText = Me.__BuildControltxtToDt()
         parser.AddParsedSubObject(toText)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5617, 377, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                            </tr>" & vbCrLf & "                            <tr>" & vbCrLf & "                                "))
         blockCell = Me.__BuildControltdblockremarks()
         parser.AddParsedSubObject(blockCell)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                "))
         releaseCell = Me.__BuildControltdreleaseremarks()
         parser.AddParsedSubObject(releaseCell)
-        parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(5994, 337, True))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            </tr>" & vbCrLf & "                        </table>" & vbCrLf & "                        "))
         saveButton = Me.__BuildControlbtSave()
         parser.AddParsedSubObject(saveButton)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
@@ -395,7 +395,6 @@ Public Class theatre_theatreblock_aspx
         UpdParameter = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control11))
         panel.ID = "UpdParameter"
-        CType(panel, IAttributeAccessor).SetAttribute("style", "margin-top: 0px !important")
         Return panel
     End Function
 
