@@ -7,6 +7,16 @@ cd "$(dirname "$0")"
 root=$(pwd)
 
 build() {
+    npm ci --no-audit --no-fund
+    mkdir -p src/jqueryui/js src/jqueryui/css/cupertino src/CSS
+    cp node_modules/jquery/jquery.js src/jqueryui/js/jquery-1.9.0.js
+    # The package's first line is a CommonJS require, which a browser cannot run.
+    tail -n +2 node_modules/jquery-ui/jquery-ui.js > src/jqueryui/js/jquery-ui-1.10.0.custom.js
+    cp node_modules/jquery-ui/themes/cupertino/jquery-ui.css src/jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css
+    cp -r node_modules/jquery-ui/themes/cupertino/images src/jqueryui/css/cupertino/
+    cp node_modules/jquery-datetimepicker/jquery.datetimepicker.css src/CSS/
+    cp node_modules/jquery-datetimepicker/build/jquery.datetimepicker.full.js src/jqueryui/js/
+    cp node_modules/php-date-formatter/js/php-date-formatter.js src/jqueryui/js/
     dotnet build src/App.vbproj -nologo -v q
     dotnet build stubs/SignIn.vbproj -nologo -v q
     cp stubs/Login.ashx src/Login.ashx

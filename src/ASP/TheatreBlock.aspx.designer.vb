@@ -111,7 +111,7 @@ Public Class theatre_theatreblock_aspx
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
         dateTimePickerLink = Me.__BuildControl__control9()
         parser.AddParsedSubObject(dateTimePickerLink)
-        parser.AddParsedSubObject(New LiteralControl(vbCrLf))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/jquery.datetimepicker.full.js""></script>" & vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/php-date-formatter.js""></script>" & vbCrLf & "    <script type=""text/javascript"" src=""TheatreBlock.js""></script>" & vbCrLf))
         Return head
     End Function
 

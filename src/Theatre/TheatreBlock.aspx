@@ -12,6 +12,9 @@
     <script type="text/javascript" src="../jqueryui/js/jquery-ui-1.10.0.custom.js"></script>
     <link href="../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css" rel="stylesheet" />
     <link href="../CSS/jquery.datetimepicker.css" rel="stylesheet" type="text/css" />
+    <script type="text/javascript" src="../jqueryui/js/jquery.datetimepicker.full.js"></script>
+    <script type="text/javascript" src="../jqueryui/js/php-date-formatter.js"></script>
+    <script type="text/javascript" src="TheatreBlock.js"></script>
 </head>
 <body>
     <form id="form1" runat="server">
