@@ -46,6 +46,18 @@ Public Class TheatreBlockTests
     End Sub
 
     <Fact>
+    Public Sub DatabaseFailureIsLoggedAndShown()
+        Sqlite("ALTER TABLE THEATRE_TABLE RENAME TO THEATRE_TABLE_AWAY")
+        Try
+            Assert.Contains("ShowError('Error','Something went wrong')", SignedInClient().GetStringAsync(BlockUrl).Result)
+        Finally
+            Sqlite("ALTER TABLE THEATRE_TABLE_AWAY RENAME TO THEATRE_TABLE")
+        End Try
+        Dim log As String = IO.File.ReadAllText(IO.Path.Combine(IO.Path.GetDirectoryName(Environment.GetEnvironmentVariable("THEATRE_DB")), "ErrorLog.txt"))
+        Assert.Contains("no such table: THEATRE_TABLE", log)
+    End Sub
+
+    <Fact>
     Public Sub VisitorWithNoSessionIsSentToSignIn()
         Dim client As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False}) With {.BaseAddress = Site}
         Dim response As HttpResponseMessage = client.GetAsync(BlockUrl).Result
@@ -85,9 +97,13 @@ Public Class TheatreBlockTests
     End Function
 
     Private Shared Function LastBlockSerialNo() As String
-        Dim sqlite As Process = Process.Start(New ProcessStartInfo("sqlite3", {Environment.GetEnvironmentVariable("THEATRE_DB"), "SELECT MAX(BLK_SLNO) FROM THEATRE_BLOCK"}) With {.RedirectStandardOutput = True})
-        Dim serialNo As String = sqlite.StandardOutput.ReadToEnd().Trim()
-        sqlite.WaitForExit()
-        Return serialNo
+        Return Sqlite("SELECT MAX(BLK_SLNO) FROM THEATRE_BLOCK")
+    End Function
+
+    Private Shared Function Sqlite(sql As String) As String
+        Dim command As Process = Process.Start(New ProcessStartInfo("sqlite3", {Environment.GetEnvironmentVariable("THEATRE_DB"), sql}) With {.RedirectStandardOutput = True})
+        Dim output As String = command.StandardOutput.ReadToEnd().Trim()
+        command.WaitForExit()
+        Return output
     End Function
 End Class
