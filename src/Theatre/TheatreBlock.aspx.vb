@@ -145,7 +145,7 @@ Partial Class Theatre_TheatreBlock
                 Dim result As Object
                 result = New TheaterBLL().BlockUnblockTable(theatreBlockDTO)
                 ' The business layer returns a Boolean for success or failure. Any other value is
-                ' treated as message text and shown as a warning.
+                ' treated as message text and shown as a warning, encoded for the script string.
                 If TypeOf result Is Boolean Then
                     If CBool(result) = True Then
                         If theatreBlockDTO.Mode = "N" Then
@@ -164,12 +164,13 @@ Partial Class Theatre_TheatreBlock
 
                     End If
                 Else
-                    _genFun.RunScript(Me, "ShowError('Warning','" & result & "');", False)
+                    _genFun.RunScript(Me, "ShowError('Warning','" & HttpUtility.JavaScriptStringEncode(result.ToString()) & "');", False)
 
                 End If
 
             Catch ex As Exception
                 _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
+                _genFun.RunScript(Me, "ShowError('Error','Something went wrong');", False)
             End Try
         End If
     End Sub
