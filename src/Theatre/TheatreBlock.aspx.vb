@@ -254,8 +254,8 @@ Partial Class Theatre_TheatreBlock
 
                 ' Written in the same "dd/MM/yyyy hh:mm tt" format that ValidatePage parses, so a
                 ' loaded block passes the date checks unchanged.
-                txtFromDt.Value = If(Not IsDBNull(dt.Rows(0)("BLK_FROM")), New GenFunction().GetDateString(CDate(dt.Rows(0)("BLK_FROM")), "dd/MM/yyyy hh:mm tt"), "")
-                txtToDt.Value = If(Not IsDBNull(dt.Rows(0)("BLK_TO")), New GenFunction().GetDateString(CDate(dt.Rows(0)("BLK_TO")), "dd/MM/yyyy hh:mm tt"), "")
+                txtFromDt.Value = If(Not IsDBNull(dt.Rows(0)("BLK_FROM")), _genFun.GetDateString(CDate(dt.Rows(0)("BLK_FROM")), "dd/MM/yyyy hh:mm tt"), "")
+                txtToDt.Value = If(Not IsDBNull(dt.Rows(0)("BLK_TO")), _genFun.GetDateString(CDate(dt.Rows(0)("BLK_TO")), "dd/MM/yyyy hh:mm tt"), "")
 
                 txtBlkRemarks.Value = If(Not IsDBNull(dt.Rows(0)("BLC_BLOCKREMARKS")), dt.Rows(0)("BLC_BLOCKREMARKS").ToString().Trim(), "")
 
